@@ -365,6 +365,44 @@ Public Class CodeLibServices
 End Class
 
 ''' <summary>
+''' The caller's credentials. The service reads them from the SOAP header of every call.
+''' </summary>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
+ System.SerializableAttribute(),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://tempuri.org/CodeLib.Web/CodeLibServices"),  _
+ System.Xml.Serialization.XmlRootAttribute([Namespace]:="http://tempuri.org/CodeLib.Web/CodeLibServices", IsNullable:=false)>  _
+Partial Public Class CredentialSoapHeader
+    Inherits System.Web.Services.Protocols.SoapHeader
+    
+    Private userNameField As String
+    
+    Private passwordField As String
+    
+    Public Property UserName() As String
+        Get
+            Return Me.userNameField
+        End Get
+        Set
+            Me.userNameField = value
+        End Set
+    End Property
+    
+    Public Property Password() As String
+        Get
+            Return Me.passwordField
+        End Get
+        Set
+            Me.passwordField = value
+        End Set
+    End Property
+End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetItemsCompletedEventHandler(ByVal sender As Object, ByVal e As GetItemsCompletedEventArgs)
+
+''' <summary>
 ''' Completion data for GetItemsAsync. The Friend constructor means only the client builds it.
 ''' </summary>
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
@@ -389,6 +427,9 @@ Public Class GetItemsCompletedEventArgs
         End Get
     End Property
 End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetDBsCompletedEventHandler(ByVal sender As Object, ByVal e As GetDBsCompletedEventArgs)
 
 ''' <summary>
 ''' Completion data for GetDBsAsync. Result throws for a failed or cancelled call, just as it
@@ -415,6 +456,9 @@ Public Class GetDBsCompletedEventArgs
     End Property
 End Class
 
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetItemsIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetItemsIDCompletedEventArgs)
+
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
  System.ComponentModel.DesignerCategoryAttribute("code")>  _
@@ -435,6 +479,9 @@ Public Class GetItemsIDCompletedEventArgs
         End Get
     End Property
 End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetFilesIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetFilesIDCompletedEventArgs)
 
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
@@ -457,6 +504,9 @@ Public Class GetFilesIDCompletedEventArgs
     End Property
 End Class
 
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetPicsIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetPicsIDCompletedEventArgs)
+
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
  System.ComponentModel.DesignerCategoryAttribute("code")>  _
@@ -477,6 +527,9 @@ Public Class GetPicsIDCompletedEventArgs
         End Get
     End Property
 End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetWebIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetWebIDCompletedEventArgs)
 
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
@@ -499,6 +552,9 @@ Public Class GetWebIDCompletedEventArgs
     End Property
 End Class
 
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub GetURLIDCompletedEventHandler(ByVal sender As Object, ByVal e As GetURLIDCompletedEventArgs)
+
 <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42"),  _
  System.Diagnostics.DebuggerStepThroughAttribute(),  _
  System.ComponentModel.DesignerCategoryAttribute("code")>  _
@@ -519,3 +575,6 @@ Public Class GetURLIDCompletedEventArgs
         End Get
     End Property
 End Class
+
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.42")>  _
+Public Delegate Sub AuthenticateCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
