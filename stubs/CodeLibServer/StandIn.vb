@@ -19,7 +19,7 @@ Public Module StandIn
     ''' <summary>
     ''' Listens on localhost at the port and answers each request on a pool thread.
     ''' </summary>
-    Public Function Start(ByVal port As Integer) As HttpListener
+    Public Sub Start(ByVal port As Integer)
         Dim listener As New HttpListener()
         listener.Prefixes.Add("http://localhost:" & port & "/")
         listener.Start()
@@ -32,8 +32,7 @@ Public Module StandIn
             End Sub)
         loopThread.IsBackground = True
         loopThread.Start()
-        Return listener
-    End Function
+    End Sub
     
     Private Sub Answer(ByVal context As HttpListenerContext)
         Dim response As HttpListenerResponse = context.Response
